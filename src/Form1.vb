@@ -2,6 +2,9 @@ Imports System.IO
 Imports System.ComponentModel
 Public Class Form1
 
+    Private Declare Function GetSystemDirectory Lib "Kernel32.dll" _
+              Alias "GetSystemDirectoryA" _
+              (ByVal lpBuffer As String, ByVal uSize As Integer) As Integer
     Private Declare Function GetSystemWow64Directory Lib "Kernel32.dll" _
               Alias "GetSystemWow64DirectoryA" _
               (ByVal lpBuffer As String, ByVal uSize As Integer) As Integer
@@ -40,7 +43,9 @@ Public Class Form1
         Dim objColl() As String
         Dim objFile As Log
 
-        objColl = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.System))
+        Dim sSysDir As String = Space(255)
+        maxlen = GetSystemDirectory(sSysDir, 255)
+        objColl = Directory.GetFiles(sSysDir.Substring(0, maxlen))
 
         ' Heading row with only Name set; its other cells stay blank in the grid and empty between
         ' tabs in the saved file.
