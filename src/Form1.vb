@@ -54,34 +54,32 @@ Public Class Form1
         lst.Add(objFile)
 
         If Not objColl Is Nothing Then
-            If Not objColl Is Nothing Then
-                Array.Sort(objColl)
-                For i = 0 To objColl.Length - 1
-                    Dim s As String = objColl(i)
-                    ' A file whose details cannot be read gets no row but still advances the
-                    ' progress.
-                    Try
-                        Dim info As New FileInfo(s)
-                        Dim v = FileVersionInfo.GetVersionInfo(s)
-                        objFile = New Log
-                        objFile.Name = Path.GetFileName(v.FileName)
-                        ' Built from the product version parts, so 10, 0, 19041 and 1 give
-                        ' "10.0.19041.1".
-                        objFile.Version = v.ProductMajorPart.ToString & "." & v.ProductMinorPart.ToString & "." & v.ProductBuildPart & "." & v.ProductPrivatePart.ToString
-                        ' Formatted with the current culture, so saved dates follow the user's
-                        ' locale.
-                        objFile.Date = info.CreationTime.ToString
-                        objFile.Dimension = info.Length.ToString
-                        v = Nothing
-                        lst.Add(objFile)
-                    Catch ex As Exception
+            Array.Sort(objColl)
+            For i = 0 To objColl.Length - 1
+                Dim s As String = objColl(i)
+                ' A file whose details cannot be read gets no row but still advances the
+                ' progress.
+                Try
+                    Dim info As New FileInfo(s)
+                    Dim v = FileVersionInfo.GetVersionInfo(s)
+                    objFile = New Log
+                    objFile.Name = Path.GetFileName(v.FileName)
+                    ' Built from the product version parts, so 10, 0, 19041 and 1 give
+                    ' "10.0.19041.1".
+                    objFile.Version = v.ProductMajorPart.ToString & "." & v.ProductMinorPart.ToString & "." & v.ProductBuildPart & "." & v.ProductPrivatePart.ToString
+                    ' Formatted with the current culture, so saved dates follow the user's
+                    ' locale.
+                    objFile.Date = info.CreationTime.ToString
+                    objFile.Dimension = info.Length.ToString
+                    v = Nothing
+                    lst.Add(objFile)
+                Catch ex As Exception
 
-                    End Try
-                    ' For 400 files, i = 200 gives 50; the bar restarts from 0 for the second
-                    ' folder.
-                    bgWorker.ReportProgress(CInt(CDbl(i) / objColl.Length * 100))
-                Next
-            End If
+                End Try
+                ' For 400 files, i = 200 gives 50; the bar restarts from 0 for the second
+                ' folder.
+                bgWorker.ReportProgress(CInt(CDbl(i) / objColl.Length * 100))
+            Next
         End If
 
         ' This row is added only when the 32-bit folder exists, so the SYSWOW64 heading appears
@@ -102,28 +100,26 @@ Public Class Form1
             objFile.Name = "SYSWOW64"
             lst.Add(objFile)
             If Not objColl Is Nothing Then
-                If Not objColl Is Nothing Then
 
-                    Array.Sort(objColl)
-                    For i = 0 To objColl.Length - 1
-                        Dim s As String = objColl(i)
-                        Try
-                            Dim info As New FileInfo(s)
-                            Dim v = FileVersionInfo.GetVersionInfo(s)
-                            objFile = New Log
-                            objFile.Name = Path.GetFileName(v.FileName)
-                            objFile.Version = v.ProductMajorPart.ToString & "." & v.ProductMinorPart.ToString & "." & v.ProductBuildPart & "." & v.ProductPrivatePart.ToString
-                            objFile.Date = info.CreationTime.ToString
-                            objFile.Dimension = info.Length.ToString
-                            v = Nothing
-                            lst.Add(objFile)
-                        Catch ex As Exception
+                Array.Sort(objColl)
+                For i = 0 To objColl.Length - 1
+                    Dim s As String = objColl(i)
+                    Try
+                        Dim info As New FileInfo(s)
+                        Dim v = FileVersionInfo.GetVersionInfo(s)
+                        objFile = New Log
+                        objFile.Name = Path.GetFileName(v.FileName)
+                        objFile.Version = v.ProductMajorPart.ToString & "." & v.ProductMinorPart.ToString & "." & v.ProductBuildPart & "." & v.ProductPrivatePart.ToString
+                        objFile.Date = info.CreationTime.ToString
+                        objFile.Dimension = info.Length.ToString
+                        v = Nothing
+                        lst.Add(objFile)
+                    Catch ex As Exception
 
-                        End Try
-                        bgWorker.ReportProgress(CInt(CDbl(i) / objColl.Length * 100))
+                    End Try
+                    bgWorker.ReportProgress(CInt(CDbl(i) / objColl.Length * 100))
 
-                    Next
-                End If
+                Next
             End If
         End If
         e.Result = (lst)
