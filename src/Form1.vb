@@ -78,7 +78,7 @@ Public Class Form1
                 End Try
                 ' For 400 files, i = 200 gives 50; the bar restarts from 0 for the second
                 ' folder.
-                bgWorker.ReportProgress(CInt(CDbl(i) / objColl.Length * 100))
+                bgWorker.ReportProgress(CInt(i / objColl.Length * 100))
             Next
         End If
 
@@ -117,12 +117,12 @@ Public Class Form1
                     Catch ex As Exception
 
                     End Try
-                    bgWorker.ReportProgress(CInt(CDbl(i) / objColl.Length * 100))
+                    bgWorker.ReportProgress(CInt(i / objColl.Length * 100))
 
                 Next
             End If
         End If
-        e.Result = (lst)
+        e.Result = lst
     End Sub
     Private Sub bgWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bgWorker.RunWorkerCompleted
         prgBar.Visible = False
