@@ -92,7 +92,7 @@ Public Class Form1
 
         ' Returns the path length, or 0 where there is no 32-bit system folder, such as on 32-bit
         ' Windows.
-        maxlen = GetSystemWow64Directory(sWcDir, 255)
+        maxlen = GetSystemWow64Directory(sWcDir, maxlen)
         If maxlen > 0 Then
             sWcDir = sWcDir.Substring(0, maxlen)
             objColl = Directory.GetFiles(sWcDir)
