@@ -88,14 +88,14 @@ Public Class Form1
         maxlen = 255
         ' The buffer is pre-filled with 255 spaces so the API has room to write the path; the size
         ' passed below must not exceed this length.
-        Dim sWcDir As String = Space(maxlen)
+        Dim sWow64Dir As String = Space(maxlen)
 
         ' Returns the path length, or 0 where there is no 32-bit system folder, such as on 32-bit
         ' Windows.
-        maxlen = GetSystemWow64Directory(sWcDir, maxlen)
+        maxlen = GetSystemWow64Directory(sWow64Dir, maxlen)
         If maxlen > 0 Then
-            sWcDir = sWcDir.Substring(0, maxlen)
-            objColl = Directory.GetFiles(sWcDir)
+            sWow64Dir = sWow64Dir.Substring(0, maxlen)
+            objColl = Directory.GetFiles(sWow64Dir)
 
             objFile.Name = "SYSWOW64"
             lst.Add(objFile)
